@@ -1,0 +1,1620 @@
+Imports Microsoft.Win32
+Imports System.Threading
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' This method handles both the Button2 click and BackgroundWorker1.DoWork, so the same
+    ''' sequence runs for either event. Its order is fixed: show the fields, confirm, start the
+    ''' workers, warm up, time three sections, stop the workers, then score and report.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click, BackgroundWorker1.DoWork
+        ' TextBox3, TextBox2 and TextBox4 are shown because this method later writes the first
+        ' integer time, second integer time and floating-point time into them.
+        TextBox3.Show()
+        TextBox4.Show()
+        TextBox7.Hide()
+        TextBox11.Hide()
+        TextBox1.Hide()
+        TextBox2.Show()
+        TextBox12.Hide()
+        TextBox10.Hide()
+        ' One thread object is built for each of Fux1 through Fux64, but only vZ5 through vZ37 are
+        ' ever started, by the branches below. A thread that is never started only costs its
+        ' object. The workers keep the other processors loaded while this method's own thread runs
+        ' the timed loops.
+        Dim vZ5 As New Threading.Thread(AddressOf Fux1)
+        Dim vZ6 As New Threading.Thread(AddressOf Fux2)
+        Dim vZ7 As New Threading.Thread(AddressOf Fux3)
+        Dim vZ8 As New Threading.Thread(AddressOf Fux4)
+        Dim vZ9 As New Threading.Thread(AddressOf Fux5)
+        Dim vZ10 As New Threading.Thread(AddressOf Fux6)
+        Dim vZ11 As New Threading.Thread(AddressOf Fux7)
+        Dim vZ12 As New Threading.Thread(AddressOf Fux8)
+        Dim vZ13 As New Threading.Thread(AddressOf Fux9)
+        Dim vZ14 As New Threading.Thread(AddressOf Fux10)
+        Dim vZ15 As New Threading.Thread(AddressOf Fux11)
+        Dim vZ16 As New Threading.Thread(AddressOf Fux12)
+        Dim vZ17 As New Threading.Thread(AddressOf Fux13)
+        Dim vZ18 As New Threading.Thread(AddressOf Fux14)
+        Dim vZ19 As New Threading.Thread(AddressOf Fux15)
+        Dim vZ20 As New Threading.Thread(AddressOf Fux16)
+        Dim vZ21 As New Threading.Thread(AddressOf Fux17)
+        Dim vZ22 As New Threading.Thread(AddressOf Fux18)
+        Dim vZ23 As New Threading.Thread(AddressOf Fux19)
+        Dim vZ24 As New Threading.Thread(AddressOf Fux20)
+        Dim vZ25 As New Threading.Thread(AddressOf Fux21)
+        Dim vZ26 As New Threading.Thread(AddressOf Fux22)
+        Dim vZ27 As New Threading.Thread(AddressOf Fux23)
+        Dim vZ28 As New Threading.Thread(AddressOf Fux24)
+        Dim vZ29 As New Threading.Thread(AddressOf Fux25)
+        Dim vZ30 As New Threading.Thread(AddressOf Fux26)
+        Dim vZ31 As New Threading.Thread(AddressOf Fux27)
+        Dim vZ32 As New Threading.Thread(AddressOf Fux28)
+        Dim vZ33 As New Threading.Thread(AddressOf Fux29)
+        Dim vZ34 As New Threading.Thread(AddressOf Fux30)
+        Dim vZ35 As New Threading.Thread(AddressOf Fux31)
+        Dim vZ36 As New Threading.Thread(AddressOf Fux32)
+        Dim vZ37 As New Threading.Thread(AddressOf Fux33)
+        Dim vZ38 As New Threading.Thread(AddressOf Fux34)
+        Dim vZ39 As New Threading.Thread(AddressOf Fux35)
+        Dim vZ40 As New Threading.Thread(AddressOf Fux36)
+        Dim vZ41 As New Threading.Thread(AddressOf Fux37)
+        Dim vZ42 As New Threading.Thread(AddressOf Fux38)
+        Dim vZ43 As New Threading.Thread(AddressOf Fux39)
+        Dim vZ44 As New Threading.Thread(AddressOf Fux40)
+        Dim vZ45 As New Threading.Thread(AddressOf Fux41)
+        Dim vZ46 As New Threading.Thread(AddressOf Fux42)
+        Dim vZ47 As New Threading.Thread(AddressOf Fux43)
+        Dim vZ48 As New Threading.Thread(AddressOf Fux44)
+        Dim vZ49 As New Threading.Thread(AddressOf Fux45)
+        Dim vZ50 As New Threading.Thread(AddressOf Fux46)
+        Dim vZ51 As New Threading.Thread(AddressOf Fux47)
+        Dim vZ52 As New Threading.Thread(AddressOf Fux48)
+        Dim vZ53 As New Threading.Thread(AddressOf Fux49)
+        Dim vZ54 As New Threading.Thread(AddressOf Fux50)
+        Dim vZ55 As New Threading.Thread(AddressOf Fux51)
+        Dim vZ56 As New Threading.Thread(AddressOf Fux52)
+        Dim vZ57 As New Threading.Thread(AddressOf Fux53)
+        Dim vZ58 As New Threading.Thread(AddressOf Fux54)
+        Dim vZ59 As New Threading.Thread(AddressOf Fux55)
+        Dim vZ60 As New Threading.Thread(AddressOf Fux56)
+        Dim vZ61 As New Threading.Thread(AddressOf Fux57)
+        Dim vZ62 As New Threading.Thread(AddressOf Fux58)
+        Dim vZ63 As New Threading.Thread(AddressOf Fux59)
+        Dim vZ64 As New Threading.Thread(AddressOf Fux60)
+        Dim vZ65 As New Threading.Thread(AddressOf Fux61)
+        Dim vZ66 As New Threading.Thread(AddressOf Fux62)
+        Dim vZ67 As New Threading.Thread(AddressOf Fux63)
+        Dim vZ68 As New Threading.Thread(AddressOf Fux64)
+        ' This box is modal, so no worker starts and no timing begins until the user presses OK.
+        MessageBox.Show("Benchmarking will begin once you press OK. Please note" _
+                        & " that it may take several minutes to complete the benchmark depending on the speed of your CPU. The application may become" _
+                        & " unresponsive for a period of time during benchmarking; please leave the benchmark running.", "Smiles App", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        ' Each branch sets a processor-affinity bit mask, one bit per processor. It then starts
+        ' one worker fewer than the processor count, because this thread takes the remaining
+        ' processor. Up to 16 processors the mask is 2^n - 1: for example, 4 processors give 15
+        ' (binary 1111) and three workers, vZ5 to vZ7. With more than 34 processors no branch
+        ' matches, so no worker starts and the affinity is left unchanged.
+        If Environment.ProcessorCount = 1 Then
+            ' With one processor no worker is started, so the timed loops run alone.
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 1
+        End If
+        If Environment.ProcessorCount = 2 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 3
+            vZ5.Start()
+        End If
+        If Environment.ProcessorCount = 3 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 7
+            vZ5.Start()
+            vZ6.Start()
+        End If
+        If Environment.ProcessorCount = 4 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 15
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+        End If
+        If Environment.ProcessorCount = 5 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 31
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+        End If
+        If Environment.ProcessorCount = 6 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 63
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+        End If
+        If Environment.ProcessorCount = 7 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 127
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+        End If
+        If Environment.ProcessorCount = 8 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 255
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+        End If
+        If Environment.ProcessorCount = 9 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 511
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+        End If
+        If Environment.ProcessorCount = 10 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 1023
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+        End If
+        If Environment.ProcessorCount = 11 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 2047
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+        End If
+        If Environment.ProcessorCount = 12 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 4095
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+        End If
+        If Environment.ProcessorCount = 13 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 8191
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+        End If
+        If Environment.ProcessorCount = 14 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 16383
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+        End If
+        If Environment.ProcessorCount = 15 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 32767
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+        End If
+        If Environment.ProcessorCount = 16 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+        End If
+        If Environment.ProcessorCount = 17 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 131070
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+        End If
+        If Environment.ProcessorCount = 18 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 262140
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+        End If
+        If Environment.ProcessorCount = 19 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 524280
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+        End If
+        If Environment.ProcessorCount = 20 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 1048560
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+        End If
+        If Environment.ProcessorCount = 21 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 2097120
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+        End If
+        If Environment.ProcessorCount = 22 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 4194240
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+        End If
+        If Environment.ProcessorCount = 23 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 8388480
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+            vZ26.Start()
+        End If
+        If Environment.ProcessorCount = 24 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 16776960
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+            vZ26.Start()
+            vZ27.Start()
+        End If
+        If Environment.ProcessorCount = 25 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 33553920
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+            vZ26.Start()
+            vZ27.Start()
+            vZ28.Start()
+        End If
+        If Environment.ProcessorCount = 26 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 67107840
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+            vZ26.Start()
+            vZ27.Start()
+            vZ28.Start()
+            vZ29.Start()
+        End If
+        If Environment.ProcessorCount = 27 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 134215680
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+            vZ26.Start()
+            vZ27.Start()
+            vZ28.Start()
+            vZ29.Start()
+            vZ30.Start()
+        End If
+        If Environment.ProcessorCount = 28 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 268431360
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+            vZ26.Start()
+            vZ27.Start()
+            vZ28.Start()
+            vZ29.Start()
+            vZ30.Start()
+            vZ31.Start()
+        End If
+        If Environment.ProcessorCount = 29 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 536862720
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+            vZ26.Start()
+            vZ27.Start()
+            vZ28.Start()
+            vZ29.Start()
+            vZ30.Start()
+            vZ31.Start()
+            vZ32.Start()
+        End If
+        If Environment.ProcessorCount = 30 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 1073725440
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+            vZ26.Start()
+            vZ27.Start()
+            vZ28.Start()
+            vZ29.Start()
+            vZ30.Start()
+            vZ31.Start()
+            vZ32.Start()
+            vZ33.Start()
+        End If
+        If Environment.ProcessorCount = 31 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 2147450880
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+            vZ26.Start()
+            vZ27.Start()
+            vZ28.Start()
+            vZ29.Start()
+            vZ30.Start()
+            vZ31.Start()
+            vZ32.Start()
+            vZ33.Start()
+            vZ34.Start()
+        End If
+        If Environment.ProcessorCount = 32 Then
+            ' The L suffix is needed from here on, because these masks exceed Integer's maximum of
+            ' 2,147,483,647. The 31-processor mask, 2,147,450,880, still fits without it.
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 4294901760L
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+            vZ26.Start()
+            vZ27.Start()
+            vZ28.Start()
+            vZ29.Start()
+            vZ30.Start()
+            vZ31.Start()
+            vZ32.Start()
+            vZ33.Start()
+            vZ34.Start()
+            vZ35.Start()
+        End If
+        If Environment.ProcessorCount = 33 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 8589803520L
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+            vZ26.Start()
+            vZ27.Start()
+            vZ28.Start()
+            vZ29.Start()
+            vZ30.Start()
+            vZ31.Start()
+            vZ32.Start()
+            vZ33.Start()
+            vZ34.Start()
+            vZ35.Start()
+            vZ36.Start()
+        End If
+        If Environment.ProcessorCount = 34 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 17179607040L
+            vZ5.Start()
+            vZ6.Start()
+            vZ7.Start()
+            vZ8.Start()
+            vZ9.Start()
+            vZ10.Start()
+            vZ11.Start()
+            vZ12.Start()
+            vZ13.Start()
+            vZ14.Start()
+            vZ15.Start()
+            vZ16.Start()
+            vZ17.Start()
+            vZ18.Start()
+            vZ19.Start()
+            vZ20.Start()
+            vZ21.Start()
+            vZ22.Start()
+            vZ23.Start()
+            vZ24.Start()
+            vZ25.Start()
+            vZ26.Start()
+            vZ27.Start()
+            vZ28.Start()
+            vZ29.Start()
+            vZ30.Start()
+            vZ31.Start()
+            vZ32.Start()
+            vZ33.Start()
+            vZ34.Start()
+            vZ35.Start()
+            vZ36.Start()
+            vZ37.Start()
+        End If
+        ' Timer4 is set to tick every 5,000 ms, that is every 5 seconds, while the benchmark runs.
+        Timer4.Interval = 5000
+        Timer4.Enabled = True
+        Label16.Show()
+        ' The status label is set before the long loops start. Once they begin, this thread does
+        ' no other work until they finish.
+        Label16.Text = "Benchmarking in progress."
+        ' These locals all start at zero. Every loop adds and then subtracts the same amount, so
+        ' each stays near zero and none of them overflows its type.
+        Dim count As Decimal
+        Dim ratio As Decimal
+        Dim style As Integer
+        Dim cores As Long
+        Dim whet As Double
+        Dim fhet As Double
+        Dim dhet As Long
+        Dim uux As Int16
+        ' This warm-up loop runs before bhet is taken, so its billion iterations are not timed.
+        ' Adding and then subtracting 1 leaves dhet at zero, so the Long never grows toward
+        ' overflow.
+        For uux1 As Int64 = 1 To 1000000000
+            dhet = dhet + 1
+            dhet = dhet - 1
+        Next
+        ' The first timed section starts here and ends at ghet. It covers the Long loop, four
+        ' Int16 loops, the Decimal loop and two Integer loops. Its tick count, whole, feeds both
+        ' TextBox3 and the 8.5e10 score term.
+        Dim bhet As DateTime = DateAndTime.Now()
+        ' This loop makes 2,000,000,001 iterations. The Int64 counter holds these bounds with room
+        ' to spare.
+        For uux1 As Int64 = -1000000000 To 1000000000
+            dhet = dhet + 1
+            dhet = dhet - 1
+        Next
+        ' The Int16 counter must stay within -32768..32767. Bounds outside that range would
+        ' overflow the counter itself, not just uux. These short loops of 2,001 and 20,001
+        ' iterations add little time next to the billion-iteration loops.
+        For uux1 As Int16 = -1000 To 1000
+            uux = uux + 1
+            uux = uux - 1
+        Next
+        For uux1 As Int16 = -10000 To 10000
+            uux = uux + 1
+            uux = uux - 1
+        Next
+        For uux1 As Int16 = -1000 To 1000
+            uux = uux + 1
+            uux = uux - 1
+        Next
+        For uux1 As Int16 = -10000 To 10000
+            uux = uux + 1
+            uux = uux - 1
+        Next
+        ' Because count is Decimal, the loop's own increment and comparison are Decimal
+        ' operations. The loop makes 10,000,001 iterations.
+        For count = 0 To 10000000
+            ratio = ratio + 0.1
+            ratio = ratio - 0.1
+        Next
+        ' An Integer counter from -1,000,000,000 to 1,000,000,000 makes 2,000,000,001 iterations.
+        ' The upper bound must stay below Integer's maximum of 2,147,483,647, or the counter
+        ' overflows.
+        For number1 As Integer = -1000000000 To 1000000000
+            style = style + 1
+            style = style - 1
+        Next
+        For number As Integer = -1000000000 To 1000000000
+            style = style + 1
+            style = style - 1
+        Next
+        ' The loops above finish before this timestamp, so only their work lies between bhet and
+        ' ghet.
+        Dim ghet As DateTime = DateAndTime.Now()
+        Dim whole As Long = ghet.Ticks - bhet.Ticks
+        ' Ticks are 100 ns, so dividing by 10,000,000 gives seconds. For example, 152,000,000
+        ' ticks show as 15.2. The text comes from Double-to-String conversion and follows the
+        ' current culture's decimal separator.
+        TextBox3.Text = CType((whole / 10000000), String)
+        ' When this runs from the button click, this thread cannot return to the message loop
+        ' until all the loops finish. Refresh forces the result to paint now rather than at the
+        ' end.
+        TextBox3.Parent.Refresh()
+        ' The second integer section runs three Integer loops, 6,000,000,003 iterations in all.
+        ' Its tick count, hwhole, is shown in TextBox2 and feeds the 9.5e10 score term.
+        Dim shet1 As DateTime = DateAndTime.Now()
+        For number As Integer = -1000000000 To 1000000000
+            style = style + 1
+            style = style - 1
+        Next
+        For number As Integer = -1000000000 To 1000000000
+            style = style + 1
+            style = style - 1
+        Next
+        For number As Integer = -1000000000 To 1000000000
+            style = style + 1
+            style = style - 1
+        Next
+        Dim hhet1 As DateTime = DateAndTime.Now()
+        Dim hwhole As Long = hhet1.Ticks - shet1.Ticks
+        TextBox2.Text = CType((hwhole / 10000000), String)
+        TextBox2.Parent.Refresh()
+        ' The floating-point section runs six loops of 1,000,000,000 iterations each, timed from
+        ' start to endtime. The loop counter fact is a Double. Whole numbers up to 2^53 are exact
+        ' in a Double, so the bound 1e9 is reached exactly and each loop ends after the right
+        ' count.
+        Dim start As DateTime = DateAndTime.Now ' Get current time
+        Dim fact As Double
+        For fact = 1.0# To 1000000000.0#
+            ' Both lines read whet, which is never assigned and stays zero. Each iteration
+            ' therefore stores 12.568 and then -12.568 into fhet, and no rounding error builds up
+            ' across iterations.
+            fhet = whet + 12.568
+            fhet = whet - 12.568
+        Next
+        For fact = 1.0# To 1000000000.0#
+            fhet = whet + 12.568
+            fhet = whet - 12.568
+        Next
+        For fact = 1.0# To 1000000000.0#
+            fhet = whet + 12.568
+            fhet = whet - 12.568
+        Next
+        For fact = 1.0# To 1000000000.0#
+            fhet = whet + 12.568
+            fhet = whet - 12.568
+        Next
+        For fact = 1.0# To 1000000000.0#
+            fhet = whet + 12.568
+            fhet = whet - 12.568
+        Next
+        For fact = 1.0# To 1000000000.0#
+            fhet = whet + 12.568
+            fhet = whet - 12.568
+        Next
+        ' This timestamp closes the floating-point section. The aborts that follow come after it,
+        ' so thread shutdown is not counted in diff.
+        Dim endtime As DateTime = DateAndTime.Now ' Time when computation ended
+        ' Each branch aborts the same workers that the matching start branch above started, so the
+        ' count of stopped threads follows the count of started ones. The stop happens after
+        ' endtime is recorded, so it is not part of any timed section.
+        If Environment.ProcessorCount = 1 Then
+            cores = 1
+        End If
+        If Environment.ProcessorCount = 2 Then
+            vZ5.Abort()
+            cores = 2
+        End If
+        If Environment.ProcessorCount = 3 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            cores = 3
+        End If
+        If Environment.ProcessorCount = 4 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            cores = 4
+        End If
+        If Environment.ProcessorCount = 5 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            cores = 5
+        End If
+        If Environment.ProcessorCount = 6 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            cores = 6
+        End If
+        If Environment.ProcessorCount = 7 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            cores = 7
+        End If
+        If Environment.ProcessorCount = 8 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            cores = 8
+        End If
+        If Environment.ProcessorCount = 9 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            cores = 9
+        End If
+        If Environment.ProcessorCount = 10 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            cores = 10
+        End If
+        If Environment.ProcessorCount = 11 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            cores = 11
+        End If
+        If Environment.ProcessorCount = 12 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            cores = 12
+        End If
+        If Environment.ProcessorCount = 13 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            cores = 13
+        End If
+        If Environment.ProcessorCount = 14 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            cores = 14
+        End If
+        If Environment.ProcessorCount = 15 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            cores = 15
+        End If
+        If Environment.ProcessorCount = 16 Then
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            cores = 16
+        End If
+        If Environment.ProcessorCount = 17 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+        End If
+        If Environment.ProcessorCount = 18 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+        End If
+        If Environment.ProcessorCount = 19 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+        End If
+        If Environment.ProcessorCount = 20 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+        End If
+        If Environment.ProcessorCount = 21 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+        End If
+        If Environment.ProcessorCount = 22 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+        End If
+        If Environment.ProcessorCount = 23 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+            vZ26.Abort()
+        End If
+        If Environment.ProcessorCount = 24 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+            vZ26.Abort()
+            vZ27.Abort()
+        End If
+        If Environment.ProcessorCount = 25 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+            vZ26.Abort()
+            vZ27.Abort()
+            vZ28.Abort()
+        End If
+        If Environment.ProcessorCount = 26 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+            vZ26.Abort()
+            vZ27.Abort()
+            vZ28.Abort()
+            vZ29.Abort()
+        End If
+        If Environment.ProcessorCount = 27 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+            vZ26.Abort()
+            vZ27.Abort()
+            vZ28.Abort()
+            vZ29.Abort()
+            vZ30.Abort()
+        End If
+        If Environment.ProcessorCount = 28 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+            vZ26.Abort()
+            vZ27.Abort()
+            vZ28.Abort()
+            vZ29.Abort()
+            vZ30.Abort()
+            vZ31.Abort()
+        End If
+        If Environment.ProcessorCount = 29 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+            vZ26.Abort()
+            vZ27.Abort()
+            vZ28.Abort()
+            vZ29.Abort()
+            vZ30.Abort()
+            vZ31.Abort()
+            vZ32.Abort()
+        End If
+        If Environment.ProcessorCount = 30 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+            vZ26.Abort()
+            vZ27.Abort()
+            vZ28.Abort()
+            vZ29.Abort()
+            vZ30.Abort()
+            vZ31.Abort()
+            vZ32.Abort()
+            vZ33.Abort()
+        End If
+        If Environment.ProcessorCount = 31 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+            vZ26.Abort()
+            vZ27.Abort()
+            vZ28.Abort()
+            vZ29.Abort()
+            vZ30.Abort()
+            vZ31.Abort()
+            vZ32.Abort()
+            vZ33.Abort()
+            vZ34.Abort()
+        End If
+        If Environment.ProcessorCount = 32 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+            vZ26.Abort()
+            vZ27.Abort()
+            vZ28.Abort()
+            vZ29.Abort()
+            vZ30.Abort()
+            vZ31.Abort()
+            vZ32.Abort()
+            vZ33.Abort()
+            vZ34.Abort()
+            vZ35.Abort()
+        End If
+        If Environment.ProcessorCount = 33 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+            vZ26.Abort()
+            vZ27.Abort()
+            vZ28.Abort()
+            vZ29.Abort()
+            vZ30.Abort()
+            vZ31.Abort()
+            vZ32.Abort()
+            vZ33.Abort()
+            vZ34.Abort()
+            vZ35.Abort()
+            vZ36.Abort()
+        End If
+        If Environment.ProcessorCount = 34 Then
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            vZ5.Abort()
+            vZ6.Abort()
+            vZ7.Abort()
+            vZ8.Abort()
+            vZ9.Abort()
+            vZ10.Abort()
+            vZ11.Abort()
+            vZ12.Abort()
+            vZ13.Abort()
+            vZ14.Abort()
+            vZ15.Abort()
+            vZ16.Abort()
+            vZ17.Abort()
+            vZ18.Abort()
+            vZ19.Abort()
+            vZ20.Abort()
+            vZ21.Abort()
+            vZ22.Abort()
+            vZ23.Abort()
+            vZ24.Abort()
+            vZ25.Abort()
+            vZ26.Abort()
+            vZ27.Abort()
+            vZ28.Abort()
+            vZ29.Abort()
+            vZ30.Abort()
+            vZ31.Abort()
+            vZ32.Abort()
+            vZ33.Abort()
+            vZ34.Abort()
+            vZ35.Abort()
+            vZ36.Abort()
+            vZ37.Abort()
+        End If
+        ' This assignment replaces whatever the branches above set. The multiplier is therefore
+        ' always Environment.ProcessorCount, whichever branch ran.
+        cores = Environment.ProcessorCount()
+        ' This is the floating-point section's length in ticks. It is shown as seconds in TextBox4
+        ' and used as the 3e10 score term's divisor.
+        Dim diff As Long = (endtime.Ticks - start.Ticks)
+        TextBox4.Text = (CType((diff / 10000000), String))
+        Dim FPU1 As Long = CType(((whole + diff) / 2), Long)
+        Dim FPU As Long = CType((diff), Long)
+        Dim ALU As Long = CType((whole), Long)
+        Dim ALU2 As Long = CType((hwhole), Long)
+        ' The score sums three terms, each a constant divided by a section's tick count, so a
+        ' faster section gives a larger score. A tick is 100 ns, so each term is the constant
+        ' divided by 10,000,000 and then by the seconds: 3,000 over the floating-point seconds,
+        ' 8,500 over the first integer section's seconds, and 9,500 over the second's. For
+        ' example, 10 s, 17 s and 19 s give 300 + 500 + 500 = 1300. The VB "/" operator and 10 ^
+        ' 10 both work in Double. A section measured as zero ticks would make its term infinite,
+        ' and converting that to Long throws an OverflowException. The conversion rounds to the
+        ' nearest whole number.
+        Dim averagefpu As Long = CType(((3 * (10 ^ 10) / FPU) + (8.5 * (10 ^ 10) / ALU) + (9.5 * 10 ^ 10 / ALU2)), Long)
+        ' The per-thread score is multiplied by the processor count set just above. With the 1300
+        ' example on 8 processors, this shows 10400.
+        TextBox6.Text = CType((averagefpu * cores), String)
+        vZ5.Abort()
+        vZ6.Abort()
+        vZ7.Abort()
+        vZ8.Abort()
+        vZ9.Abort()
+        vZ10.Abort()
+        vZ11.Abort()
+        vZ12.Abort()
+        vZ13.Abort()
+        vZ14.Abort()
+        vZ15.Abort()
+        vZ16.Abort()
+        vZ17.Abort()
+        vZ18.Abort()
+        vZ19.Abort()
+        ' The status label changes only after every section has been timed and the score has been
+        ' written.
+        Label16.Text = "Benchmark 2 complete."
+        Button5.Show()
+        ' Button2 is hidden once the run completes, and Button5 takes its place.
+        Button2.Hide()
+        ' TextBox5 copies the scaled score from TextBox6, so it holds the same value as the score
+        ' shown.
+        TextBox5.Text = TextBox6.Text
+        TextBox9.Text = TextBox8.Text
+        ' Completion is announced only after the score is in TextBox6 and copied to TextBox5.
+        MessageBox.Show("Benchmark 2 completed!", "Smiles App", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+End Class
