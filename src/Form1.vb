@@ -47,6 +47,7 @@ Partial Public Class Form1
     Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Private cpu, ram As Single
 
     ''' <summary>
     ''' Opens with the labels, text boxes and pictures used for results hidden, and with Button4
@@ -663,5 +664,186 @@ Partial Public Class Form1
             q = q + 1
 
         End While
+    End Sub
+    ' Fux5 to Fux64 each run the same 12 passes as Fux1, one per worker thread.
+    Public Sub Fux5()
+        Fux1()
+    End Sub
+    Public Sub Fux6()
+        Fux1()
+    End Sub
+    Public Sub Fux7()
+        Fux1()
+    End Sub
+    Public Sub Fux8()
+        Fux1()
+    End Sub
+    Public Sub Fux9()
+        Fux1()
+    End Sub
+    Public Sub Fux10()
+        Fux1()
+    End Sub
+    Public Sub Fux11()
+        Fux1()
+    End Sub
+    Public Sub Fux12()
+        Fux1()
+    End Sub
+    Public Sub Fux13()
+        Fux1()
+    End Sub
+    Public Sub Fux14()
+        Fux1()
+    End Sub
+    Public Sub Fux15()
+        Fux1()
+    End Sub
+    Public Sub Fux16()
+        Fux1()
+    End Sub
+    Public Sub Fux17()
+        Fux1()
+    End Sub
+    Public Sub Fux18()
+        Fux1()
+    End Sub
+    Public Sub Fux19()
+        Fux1()
+    End Sub
+    Public Sub Fux20()
+        Fux1()
+    End Sub
+    Public Sub Fux21()
+        Fux1()
+    End Sub
+    Public Sub Fux22()
+        Fux1()
+    End Sub
+    Public Sub Fux23()
+        Fux1()
+    End Sub
+    Public Sub Fux24()
+        Fux1()
+    End Sub
+    Public Sub Fux25()
+        Fux1()
+    End Sub
+    Public Sub Fux26()
+        Fux1()
+    End Sub
+    Public Sub Fux27()
+        Fux1()
+    End Sub
+    Public Sub Fux28()
+        Fux1()
+    End Sub
+    Public Sub Fux29()
+        Fux1()
+    End Sub
+    Public Sub Fux30()
+        Fux1()
+    End Sub
+    Public Sub Fux31()
+        Fux1()
+    End Sub
+    Public Sub Fux32()
+        Fux1()
+    End Sub
+    Public Sub Fux33()
+        Fux1()
+    End Sub
+    Public Sub Fux34()
+        Fux1()
+    End Sub
+    Public Sub Fux35()
+        Fux1()
+    End Sub
+    Public Sub Fux36()
+        Fux1()
+    End Sub
+    Public Sub Fux37()
+        Fux1()
+    End Sub
+    Public Sub Fux38()
+        Fux1()
+    End Sub
+    Public Sub Fux39()
+        Fux1()
+    End Sub
+    Public Sub Fux40()
+        Fux1()
+    End Sub
+    Public Sub Fux41()
+        Fux1()
+    End Sub
+    Public Sub Fux42()
+        Fux1()
+    End Sub
+    Public Sub Fux43()
+        Fux1()
+    End Sub
+    Public Sub Fux44()
+        Fux1()
+    End Sub
+    Public Sub Fux45()
+        Fux1()
+    End Sub
+    Public Sub Fux46()
+        Fux1()
+    End Sub
+    Public Sub Fux47()
+        Fux1()
+    End Sub
+    Public Sub Fux48()
+        Fux1()
+    End Sub
+    Public Sub Fux49()
+        Fux1()
+    End Sub
+    Public Sub Fux50()
+        Fux1()
+    End Sub
+    Public Sub Fux51()
+        Fux1()
+    End Sub
+    Public Sub Fux52()
+        Fux1()
+    End Sub
+    Public Sub Fux53()
+        Fux1()
+    End Sub
+    Public Sub Fux54()
+        Fux1()
+    End Sub
+    Public Sub Fux55()
+        Fux1()
+    End Sub
+    Public Sub Fux56()
+        Fux1()
+    End Sub
+    Public Sub Fux57()
+        Fux1()
+    End Sub
+    Public Sub Fux58()
+        Fux1()
+    End Sub
+    Public Sub Fux59()
+        Fux1()
+    End Sub
+    Public Sub Fux60()
+        Fux1()
+    End Sub
+    Public Sub Fux61()
+        Fux1()
+    End Sub
+    Public Sub Fux62()
+        Fux1()
+    End Sub
+    Public Sub Fux63()
+        Fux1()
+    End Sub
+    Public Sub Fux64()
+        Fux1()
     End Sub
 End Class
