@@ -7,6 +7,7 @@ Public Class StartTests
                 Dim form As Form1 = My.MyProject.Forms.Form1
                 form.Show()
                 Application.DoEvents()
+                Assert.True(form.Timer1.Enabled)
                 Assert.True(form.Button4.Visible)
                 Assert.False(form.Button2.Visible)
                 Assert.False(form.Button5.Visible)

@@ -1,4 +1,7 @@
-' Runs a test's body on a thread of its own, as the program runs Form1 on its main thread.
+' Runs each test's body on a thread of its own, as the program runs Form1 on its main thread;
+' one test at a time, since the benchmarks time the processors and the windows share one display.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Module UiThread
 
     Public Sub Run(ByVal body As Action)
@@ -16,5 +19,20 @@ Public Module UiThread
         thread.Join()
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
+
+    ' The forms of this thread open now, Form1's message boxes among them.
+    Public Function OpenForms() As Form()
+        Return Application.OpenForms.Cast(Of Form)().ToArray()
+    End Function
+
+    ' Pumps the message loop until the condition holds, for two seconds at most.
+    Public Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(2)
+        While Not condition() AndAlso DateTime.Now < deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return condition()
+    End Function
 
 End Module
