@@ -4,8 +4,7 @@ Public Class BenchmarkTests
     Public Sub ThreeBenchmarksRunInTurnAndScoreTheirTimes()
         UiThread.Run(
             Sub()
-                Dim form As Form1 = My.MyProject.Forms.Form1
-                form.Show()
+                Dim form As Form1 = ShowMainForm()
                 Dim answered As Integer = 0
                 Using answer As New Timer With {.Interval = 200}
                     ' A person presses OK on each message box, before and after each run.

@@ -4,8 +4,7 @@ Public Class MainWindowTests
     Public Sub ResultsViewsShowTheirGroupOfTimesAndHideTheOthers()
         UiThread.Run(
             Sub()
-                Dim form As Form1 = My.MyProject.Forms.Form1
-                form.Show()
+                Dim form As Form1 = ShowMainForm()
                 Dim views = New Dictionary(Of ToolStripMenuItem, Control()) From {
                     {form.MultithreadedBenchmarkToolStripMenuItem1, New Control() {form.TextBox3, form.TextBox2, form.TextBox4}},
                     {form.SinglethreadedBenchmarkToolStripMenuItem1, New Control() {form.TextBox7, form.TextBox1, form.TextBox11}},
@@ -26,8 +25,7 @@ Public Class MainWindowTests
     Public Sub AboutUsOpensForm4()
         UiThread.Run(
             Sub()
-                Dim form As Form1 = My.MyProject.Forms.Form1
-                form.Show()
+                Dim form As Form1 = ShowMainForm()
                 form.AboutUsToolStripMenuItem1.PerformClick()
                 Dim about As Form = OpenForms().OfType(Of Form4)().Single()
                 Assert.True(about.Visible)
@@ -40,8 +38,7 @@ Public Class MainWindowTests
     Public Sub HoveringAPictureButtonShowsItsPictureAndPressingTheMenuPictureDropsTheMenuDown()
         UiThread.Run(
             Sub()
-                Dim form As Form1 = My.MyProject.Forms.Form1
-                form.Show()
+                Dim form As Form1 = ShowMainForm()
                 Application.DoEvents()
                 Dim away As Point = form.PointToScreen(New Point(form.ClientSize.Width - 2, form.ClientSize.Height - 2))
                 For Each pair In {({form.PictureBox1, form.PictureBox2}), ({form.PictureBox3, form.PictureBox4}), ({form.PictureBox5, form.PictureBox6})}

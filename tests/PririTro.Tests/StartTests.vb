@@ -4,8 +4,7 @@ Public Class StartTests
     Public Sub MainFormOpensInItsStartState()
         UiThread.Run(
             Sub()
-                Dim form As Form1 = My.MyProject.Forms.Form1
-                form.Show()
+                Dim form As Form1 = ShowMainForm()
                 Application.DoEvents()
                 Assert.True(form.Timer1.Enabled)
                 Assert.True(form.Button4.Visible)

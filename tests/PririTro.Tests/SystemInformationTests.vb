@@ -4,8 +4,7 @@ Public Class SystemInformationTests
     Public Sub SystemInformationShowsTheProcessorAndInstalledMemory()
         UiThread.Run(
             Sub()
-                Dim form As Form1 = My.MyProject.Forms.Form1
-                form.Show()
+                Dim form As Form1 = ShowMainForm()
                 form.SystemInformationToolStripMenuItem1.PerformClick()
                 Dim info As Form3 = OpenForms().OfType(Of Form3)().Single()
                 Assert.Equal(ProcessorName(), info.Label25.Text)
@@ -37,7 +36,7 @@ Public Class SystemInformationTests
 
     ' The machine's total memory from /proc/meminfo, in MB.
     Private Function InstalledMemory() As String
-        Dim kilobytes As Double = IO.File.ReadAllLines("/proc/meminfo").First(Function(l) l.StartsWith("MemTotal:")).Split(" "c).Reverse().Skip(1).First()
+        Dim kilobytes As Double = IO.File.ReadAllLines("/proc/meminfo").First(Function(l) l.StartsWith("MemTotal:")).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)(1)
         Return Math.Round(kilobytes / 1024, 2) & " MB"
     End Function
 

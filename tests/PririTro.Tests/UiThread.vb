@@ -20,6 +20,13 @@ Public Module UiThread
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
+    ' Form1 as the program creates and shows it: My application's main form is its default instance.
+    Public Function ShowMainForm() As Form1
+        Dim form As Form1 = My.MyProject.Forms.Form1
+        form.Show()
+        Return form
+    End Function
+
     ' The forms of this thread open now, Form1's message boxes among them.
     Public Function OpenForms() As Form()
         Return Application.OpenForms.Cast(Of Form)().ToArray()
