@@ -15,7 +15,7 @@ Partial Class Form4
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(200, 13)
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = "Smiles App, a CPU benchmark."
+        Me.Label1.Text = "A CPU benchmark."
         '
         'Form4
         '
