@@ -94,7 +94,7 @@ Partial Public Class Form1
                         & " unresponsive for a period of time during benchmarking; please leave the benchmark running.", "Smiles App", MessageBoxButtons.OK, MessageBoxIcon.Information)
         ' Each branch sets a processor-affinity bit mask, one bit per processor. It then starts
         ' one worker fewer than the processor count, because this thread takes the remaining
-        ' processor. Up to 16 processors the mask is 2^n - 1: for example, 4 processors give 15
+        ' processor. Up to 34 processors the mask is 2^n - 1: for example, 4 processors give 15
         ' (binary 1111) and three workers, vZ5 to vZ7. With more than 34 processors no branch
         ' matches, so no worker starts and the affinity is left unchanged.
         If Environment.ProcessorCount = 1 Then
@@ -267,7 +267,7 @@ Partial Public Class Form1
             vZ19.Start()
         End If
         If Environment.ProcessorCount = 17 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 131070
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 131071
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -286,7 +286,7 @@ Partial Public Class Form1
             vZ20.Start()
         End If
         If Environment.ProcessorCount = 18 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 262140
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 262143
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -306,7 +306,7 @@ Partial Public Class Form1
             vZ21.Start()
         End If
         If Environment.ProcessorCount = 19 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 524280
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 524287
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -327,7 +327,7 @@ Partial Public Class Form1
             vZ22.Start()
         End If
         If Environment.ProcessorCount = 20 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 1048560
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 1048575
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -349,7 +349,7 @@ Partial Public Class Form1
             vZ23.Start()
         End If
         If Environment.ProcessorCount = 21 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 2097120
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 2097151
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -372,7 +372,7 @@ Partial Public Class Form1
             vZ24.Start()
         End If
         If Environment.ProcessorCount = 22 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 4194240
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 4194303
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -396,7 +396,7 @@ Partial Public Class Form1
             vZ25.Start()
         End If
         If Environment.ProcessorCount = 23 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 8388480
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 8388607
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -421,7 +421,7 @@ Partial Public Class Form1
             vZ26.Start()
         End If
         If Environment.ProcessorCount = 24 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 16776960
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 16777215
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -447,7 +447,7 @@ Partial Public Class Form1
             vZ27.Start()
         End If
         If Environment.ProcessorCount = 25 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 33553920
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 33554431
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -474,7 +474,7 @@ Partial Public Class Form1
             vZ28.Start()
         End If
         If Environment.ProcessorCount = 26 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 67107840
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 67108863
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -502,7 +502,7 @@ Partial Public Class Form1
             vZ29.Start()
         End If
         If Environment.ProcessorCount = 27 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 134215680
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 134217727
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -531,7 +531,7 @@ Partial Public Class Form1
             vZ30.Start()
         End If
         If Environment.ProcessorCount = 28 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 268431360
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 268435455
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -561,7 +561,7 @@ Partial Public Class Form1
             vZ31.Start()
         End If
         If Environment.ProcessorCount = 29 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 536862720
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 536870911
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -592,7 +592,7 @@ Partial Public Class Form1
             vZ32.Start()
         End If
         If Environment.ProcessorCount = 30 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 1073725440
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 1073741823
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -624,7 +624,7 @@ Partial Public Class Form1
             vZ33.Start()
         End If
         If Environment.ProcessorCount = 31 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 2147450880
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 2147483647
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -658,8 +658,8 @@ Partial Public Class Form1
         End If
         If Environment.ProcessorCount = 32 Then
             ' The L suffix is needed from here on, because these masks exceed Integer's maximum of
-            ' 2,147,483,647. The 31-processor mask, 2,147,450,880, still fits without it.
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 4294901760L
+            ' 2,147,483,647. The 31-processor mask, 2,147,483,647, still fits without it.
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 4294967295L
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -693,7 +693,7 @@ Partial Public Class Form1
             vZ35.Start()
         End If
         If Environment.ProcessorCount = 33 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 8589803520L
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 8589934591L
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -728,7 +728,7 @@ Partial Public Class Form1
             vZ36.Start()
         End If
         If Environment.ProcessorCount = 34 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 17179607040L
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 17179869183L
             vZ5.Start()
             vZ6.Start()
             vZ7.Start()
@@ -1072,7 +1072,7 @@ Partial Public Class Form1
             cores = 16
         End If
         If Environment.ProcessorCount = 17 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 131071
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1091,7 +1091,7 @@ Partial Public Class Form1
             vZ20.Abort()
         End If
         If Environment.ProcessorCount = 18 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 262143
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1111,7 +1111,7 @@ Partial Public Class Form1
             vZ21.Abort()
         End If
         If Environment.ProcessorCount = 19 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 524287
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1132,7 +1132,7 @@ Partial Public Class Form1
             vZ22.Abort()
         End If
         If Environment.ProcessorCount = 20 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 1048575
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1154,7 +1154,7 @@ Partial Public Class Form1
             vZ23.Abort()
         End If
         If Environment.ProcessorCount = 21 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 2097151
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1177,7 +1177,7 @@ Partial Public Class Form1
             vZ24.Abort()
         End If
         If Environment.ProcessorCount = 22 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 4194303
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1201,7 +1201,7 @@ Partial Public Class Form1
             vZ25.Abort()
         End If
         If Environment.ProcessorCount = 23 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 8388607
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1226,7 +1226,7 @@ Partial Public Class Form1
             vZ26.Abort()
         End If
         If Environment.ProcessorCount = 24 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 16777215
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1252,7 +1252,7 @@ Partial Public Class Form1
             vZ27.Abort()
         End If
         If Environment.ProcessorCount = 25 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 33554431
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1279,7 +1279,7 @@ Partial Public Class Form1
             vZ28.Abort()
         End If
         If Environment.ProcessorCount = 26 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 67108863
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1307,7 +1307,7 @@ Partial Public Class Form1
             vZ29.Abort()
         End If
         If Environment.ProcessorCount = 27 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 134217727
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1336,7 +1336,7 @@ Partial Public Class Form1
             vZ30.Abort()
         End If
         If Environment.ProcessorCount = 28 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 268435455
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1366,7 +1366,7 @@ Partial Public Class Form1
             vZ31.Abort()
         End If
         If Environment.ProcessorCount = 29 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 536870911
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1397,7 +1397,7 @@ Partial Public Class Form1
             vZ32.Abort()
         End If
         If Environment.ProcessorCount = 30 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 1073741823
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1429,7 +1429,7 @@ Partial Public Class Form1
             vZ33.Abort()
         End If
         If Environment.ProcessorCount = 31 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 2147483647
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1462,7 +1462,7 @@ Partial Public Class Form1
             vZ34.Abort()
         End If
         If Environment.ProcessorCount = 32 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 4294967295L
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1496,7 +1496,7 @@ Partial Public Class Form1
             vZ35.Abort()
         End If
         If Environment.ProcessorCount = 33 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 8589934591L
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()
@@ -1531,7 +1531,7 @@ Partial Public Class Form1
             vZ36.Abort()
         End If
         If Environment.ProcessorCount = 34 Then
-            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 65535
+            System.Diagnostics.Process.GetCurrentProcess().ProcessorAffinity = 17179869183L
             vZ5.Abort()
             vZ6.Abort()
             vZ7.Abort()

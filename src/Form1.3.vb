@@ -14,7 +14,9 @@ Partial Public Class Form1
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
 
         ' Bit mask 1 pins the whole process to logical processor 0, so every timed loop below runs
-        ' on one core. The affinity block after the score widens the mask again.
+        ' on one core. The affinity block after the score widens the mask again; above 16
+        ' processors it puts back the mask kept here.
+        Dim affinity As IntPtr = Process.GetCurrentProcess.ProcessorAffinity
         Process.GetCurrentProcess.ProcessorAffinity = 1
 
         TextBox3.Hide()
@@ -265,6 +267,11 @@ Partial Public Class Form1
         If Environment.ProcessorCount = 16 Then
 
             Process.GetCurrentProcess.ProcessorAffinity = 65535
+
+        End If
+        If Environment.ProcessorCount > 16 Then
+
+            Process.GetCurrentProcess.ProcessorAffinity = affinity
 
         End If
 

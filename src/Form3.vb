@@ -47,6 +47,8 @@ Public Class Form3
             Next
             returnvalue = Math.Round(Convert.ToDouble(Val(vm)) / 1024 / 1024, 2) & " MB"
         End If
+        searcher.Dispose()
+        searchPro.Dispose()
         GetInfo = returnvalue
     End Function
 

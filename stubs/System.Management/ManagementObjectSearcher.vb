@@ -5,6 +5,7 @@
 Namespace System.Management
 
     Public Class ManagementObjectSearcher
+        Inherits ComponentModel.Component
         Private ReadOnly queryString As String
 
         Public Sub New(ByVal queryString As String)
