@@ -321,9 +321,9 @@ Partial Public Class Form1
 
         Label16.Show()
 
-        Dim SB1M1thread1 As New System.Threading.Thread(AddressOf Fux62)
-        Dim SB1M1thread2 As New System.Threading.Thread(AddressOf Fux63)
-        Dim SB1M1thread3 As New System.Threading.Thread(AddressOf Fux64)
+        Dim SB1M1thread1 As New System.Threading.Thread(AddressOf Workload62)
+        Dim SB1M1thread2 As New System.Threading.Thread(AddressOf Workload63)
+        Dim SB1M1thread3 As New System.Threading.Thread(AddressOf Workload64)
 
         Dim Int32C, Int32CT As Integer
         Dim Int32Tick, Int64Tick, processors As Long

@@ -84,16 +84,16 @@ Partial Public Class Form1
     End Sub
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         ' Windows Forms timers tick on the UI thread, so these readings pause whenever that thread
-        ' is busy. That happens, for example, while one of the Fux methods runs on it directly.
+        ' is busy. That happens, for example, while one of the Workload methods runs on it directly.
         cpu = PerformanceCounter1.NextValue()
         ram = PerformanceCounter2.NextValue()
     End Sub
     ''' <summary>
-    ''' Runs 12 passes of 1000000000 iterations each, 12,000,000,000 iterations in all. Fux2, Fux3
-    ''' and Fux4 run the same 12 passes, so any two of them carry an equal amount of work. Adding or
+    ''' Runs 12 passes of 1000000000 iterations each, 12,000,000,000 iterations in all. Workload2, Workload3
+    ''' and Workload4 run the same 12 passes, so any two of them carry an equal amount of work. Adding or
     ''' removing a pass here alone would make this one run longer or shorter than the others.
     ''' </summary>
-    Public Sub Fux1()
+    Public Sub Workload1()
         'my try for multi threaded cpu benchmark
         Dim q As Integer
         ' Starting at 1 and testing with <= gives exactly 1000000000 iterations per pass.
@@ -243,11 +243,11 @@ Partial Public Class Form1
         End While
     End Sub
     ''' <summary>
-    ''' Same workload as Fux1: 12 passes of 1000000000 iterations, with q reset to 1 before each
-    ''' pass. Keep the pass count in step with Fux1, Fux3 and Fux4 so that times taken by them stay
+    ''' Same workload as Workload1: 12 passes of 1000000000 iterations, with q reset to 1 before each
+    ''' pass. Keep the pass count in step with Workload1, Workload3 and Workload4 so that times taken by them stay
     ''' comparable.
     ''' </summary>
-    Public Sub Fux2()
+    Public Sub Workload2()
         'my try for multi threaded cpu benchmark
         Dim q As Integer
         q = 1
@@ -385,10 +385,10 @@ Partial Public Class Form1
 
     End Sub
     ''' <summary>
-    ''' Same workload as Fux1 and Fux2: 12 passes of 1000000000 iterations each. budala and q are
-    ''' local, so each call works on its own copies and shares no state with the other Fux methods.
+    ''' Same workload as Workload1 and Workload2: 12 passes of 1000000000 iterations each. budala and q are
+    ''' local, so each call works on its own copies and shares no state with the other Workload methods.
     ''' </summary>
-    Public Sub Fux3()
+    Public Sub Workload3()
         'my try for multi threaded cpu benchmark
         Dim q As Integer
         q = 1
@@ -525,10 +525,10 @@ Partial Public Class Form1
         End While
     End Sub
     ''' <summary>
-    ''' Same 12 passes of 1000000000 iterations as Fux1 to Fux3. This method has a blank line before
+    ''' Same 12 passes of 1000000000 iterations as Workload1 to Workload3. This method has a blank line before
     ''' its fourth pass, but the pass count and the bound are identical to the others.
     ''' </summary>
-    Public Sub Fux4()
+    Public Sub Workload4()
         'my try for multi threaded cpu benchmark
         Dim q As Integer
         q = 1
@@ -665,185 +665,185 @@ Partial Public Class Form1
 
         End While
     End Sub
-    ' Fux5 to Fux64 each run the same 12 passes as Fux1, one per worker thread.
-    Public Sub Fux5()
-        Fux1()
+    ' Workload5 to Workload64 each run the same 12 passes as Workload1, one per worker thread.
+    Public Sub Workload5()
+        Workload1()
     End Sub
-    Public Sub Fux6()
-        Fux1()
+    Public Sub Workload6()
+        Workload1()
     End Sub
-    Public Sub Fux7()
-        Fux1()
+    Public Sub Workload7()
+        Workload1()
     End Sub
-    Public Sub Fux8()
-        Fux1()
+    Public Sub Workload8()
+        Workload1()
     End Sub
-    Public Sub Fux9()
-        Fux1()
+    Public Sub Workload9()
+        Workload1()
     End Sub
-    Public Sub Fux10()
-        Fux1()
+    Public Sub Workload10()
+        Workload1()
     End Sub
-    Public Sub Fux11()
-        Fux1()
+    Public Sub Workload11()
+        Workload1()
     End Sub
-    Public Sub Fux12()
-        Fux1()
+    Public Sub Workload12()
+        Workload1()
     End Sub
-    Public Sub Fux13()
-        Fux1()
+    Public Sub Workload13()
+        Workload1()
     End Sub
-    Public Sub Fux14()
-        Fux1()
+    Public Sub Workload14()
+        Workload1()
     End Sub
-    Public Sub Fux15()
-        Fux1()
+    Public Sub Workload15()
+        Workload1()
     End Sub
-    Public Sub Fux16()
-        Fux1()
+    Public Sub Workload16()
+        Workload1()
     End Sub
-    Public Sub Fux17()
-        Fux1()
+    Public Sub Workload17()
+        Workload1()
     End Sub
-    Public Sub Fux18()
-        Fux1()
+    Public Sub Workload18()
+        Workload1()
     End Sub
-    Public Sub Fux19()
-        Fux1()
+    Public Sub Workload19()
+        Workload1()
     End Sub
-    Public Sub Fux20()
-        Fux1()
+    Public Sub Workload20()
+        Workload1()
     End Sub
-    Public Sub Fux21()
-        Fux1()
+    Public Sub Workload21()
+        Workload1()
     End Sub
-    Public Sub Fux22()
-        Fux1()
+    Public Sub Workload22()
+        Workload1()
     End Sub
-    Public Sub Fux23()
-        Fux1()
+    Public Sub Workload23()
+        Workload1()
     End Sub
-    Public Sub Fux24()
-        Fux1()
+    Public Sub Workload24()
+        Workload1()
     End Sub
-    Public Sub Fux25()
-        Fux1()
+    Public Sub Workload25()
+        Workload1()
     End Sub
-    Public Sub Fux26()
-        Fux1()
+    Public Sub Workload26()
+        Workload1()
     End Sub
-    Public Sub Fux27()
-        Fux1()
+    Public Sub Workload27()
+        Workload1()
     End Sub
-    Public Sub Fux28()
-        Fux1()
+    Public Sub Workload28()
+        Workload1()
     End Sub
-    Public Sub Fux29()
-        Fux1()
+    Public Sub Workload29()
+        Workload1()
     End Sub
-    Public Sub Fux30()
-        Fux1()
+    Public Sub Workload30()
+        Workload1()
     End Sub
-    Public Sub Fux31()
-        Fux1()
+    Public Sub Workload31()
+        Workload1()
     End Sub
-    Public Sub Fux32()
-        Fux1()
+    Public Sub Workload32()
+        Workload1()
     End Sub
-    Public Sub Fux33()
-        Fux1()
+    Public Sub Workload33()
+        Workload1()
     End Sub
-    Public Sub Fux34()
-        Fux1()
+    Public Sub Workload34()
+        Workload1()
     End Sub
-    Public Sub Fux35()
-        Fux1()
+    Public Sub Workload35()
+        Workload1()
     End Sub
-    Public Sub Fux36()
-        Fux1()
+    Public Sub Workload36()
+        Workload1()
     End Sub
-    Public Sub Fux37()
-        Fux1()
+    Public Sub Workload37()
+        Workload1()
     End Sub
-    Public Sub Fux38()
-        Fux1()
+    Public Sub Workload38()
+        Workload1()
     End Sub
-    Public Sub Fux39()
-        Fux1()
+    Public Sub Workload39()
+        Workload1()
     End Sub
-    Public Sub Fux40()
-        Fux1()
+    Public Sub Workload40()
+        Workload1()
     End Sub
-    Public Sub Fux41()
-        Fux1()
+    Public Sub Workload41()
+        Workload1()
     End Sub
-    Public Sub Fux42()
-        Fux1()
+    Public Sub Workload42()
+        Workload1()
     End Sub
-    Public Sub Fux43()
-        Fux1()
+    Public Sub Workload43()
+        Workload1()
     End Sub
-    Public Sub Fux44()
-        Fux1()
+    Public Sub Workload44()
+        Workload1()
     End Sub
-    Public Sub Fux45()
-        Fux1()
+    Public Sub Workload45()
+        Workload1()
     End Sub
-    Public Sub Fux46()
-        Fux1()
+    Public Sub Workload46()
+        Workload1()
     End Sub
-    Public Sub Fux47()
-        Fux1()
+    Public Sub Workload47()
+        Workload1()
     End Sub
-    Public Sub Fux48()
-        Fux1()
+    Public Sub Workload48()
+        Workload1()
     End Sub
-    Public Sub Fux49()
-        Fux1()
+    Public Sub Workload49()
+        Workload1()
     End Sub
-    Public Sub Fux50()
-        Fux1()
+    Public Sub Workload50()
+        Workload1()
     End Sub
-    Public Sub Fux51()
-        Fux1()
+    Public Sub Workload51()
+        Workload1()
     End Sub
-    Public Sub Fux52()
-        Fux1()
+    Public Sub Workload52()
+        Workload1()
     End Sub
-    Public Sub Fux53()
-        Fux1()
+    Public Sub Workload53()
+        Workload1()
     End Sub
-    Public Sub Fux54()
-        Fux1()
+    Public Sub Workload54()
+        Workload1()
     End Sub
-    Public Sub Fux55()
-        Fux1()
+    Public Sub Workload55()
+        Workload1()
     End Sub
-    Public Sub Fux56()
-        Fux1()
+    Public Sub Workload56()
+        Workload1()
     End Sub
-    Public Sub Fux57()
-        Fux1()
+    Public Sub Workload57()
+        Workload1()
     End Sub
-    Public Sub Fux58()
-        Fux1()
+    Public Sub Workload58()
+        Workload1()
     End Sub
-    Public Sub Fux59()
-        Fux1()
+    Public Sub Workload59()
+        Workload1()
     End Sub
-    Public Sub Fux60()
-        Fux1()
+    Public Sub Workload60()
+        Workload1()
     End Sub
-    Public Sub Fux61()
-        Fux1()
+    Public Sub Workload61()
+        Workload1()
     End Sub
-    Public Sub Fux62()
-        Fux1()
+    Public Sub Workload62()
+        Workload1()
     End Sub
-    Public Sub Fux63()
-        Fux1()
+    Public Sub Workload63()
+        Workload1()
     End Sub
-    Public Sub Fux64()
-        Fux1()
+    Public Sub Workload64()
+        Workload1()
     End Sub
 End Class
