@@ -99,21 +99,21 @@ Partial Public Class Form1
         ' Starting at 1 and testing with <= gives exactly 1000000000 iterations per pass.
         q = 1
 
-        ' There is no initializer, so budala starts at 0 each time the method is called.
-        Dim budala As Integer
+        ' There is no initializer, so total starts at 0 each time the method is called.
+        Dim total As Integer
         ' q is an Integer and this loop ends only when q reaches 1000000001, which still fits
         ' below Integer.MaxValue (2147483647). A bound at or above that maximum would make q + 1
         ' overflow before the test could fail.
         While q <= 1000000000
-            ' budala is an Integer, so the Double result 0 + 0.1 is rounded back to 0 when it is
-            ' assigned. This implicit narrowing only compiles with Option Strict Off. budala
+            ' total is an Integer, so the Double result 0 + 0.1 is rounded back to 0 when it is
+            ' assigned. This implicit narrowing only compiles with Option Strict Off. total
             ' therefore stays 0 through every pass of every loop.
-            budala = budala + 0.1
+            total = total + 0.1
 
             ' The same rounding applies here: 0 - 0.1 gives -0.1, which rounds to 0. Each
-            ' iteration leaves budala exactly where it started, so its value never grows or
+            ' iteration leaves total exactly where it started, so its value never grows or
             ' shrinks however many passes run.
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -124,20 +124,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -146,20 +135,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -168,20 +146,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -190,20 +157,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -212,20 +168,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -234,9 +179,64 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
 
             q = q + 1
 
@@ -252,11 +252,11 @@ Partial Public Class Form1
         Dim q As Integer
         q = 1
 
-        Dim budala As Integer
+        Dim total As Integer
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -265,20 +265,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -287,20 +276,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -309,20 +287,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -331,20 +298,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -353,20 +309,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -375,9 +320,64 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
 
             q = q + 1
 
@@ -385,7 +385,7 @@ Partial Public Class Form1
 
     End Sub
     ''' <summary>
-    ''' Same workload as Workload1 and Workload2: 12 passes of 1000000000 iterations each. budala and q are
+    ''' Same workload as Workload1 and Workload2: 12 passes of 1000000000 iterations each. total and q are
     ''' local, so each call works on its own copies and shares no state with the other Workload methods.
     ''' </summary>
     Public Sub Workload3()
@@ -393,11 +393,11 @@ Partial Public Class Form1
         Dim q As Integer
         q = 1
 
-        Dim budala As Integer
+        Dim total As Integer
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -406,20 +406,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -428,20 +417,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -450,20 +428,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -472,20 +439,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -494,20 +450,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -516,9 +461,64 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
 
             q = q + 1
 
@@ -533,11 +533,11 @@ Partial Public Class Form1
         Dim q As Integer
         q = 1
 
-        Dim budala As Integer
+        Dim total As Integer
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -546,32 +546,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -580,9 +557,21 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
 
             q = q + 1
 
@@ -591,20 +580,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -613,20 +591,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -635,20 +602,9 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
-
-            q = q + 1
-
-        End While
-
-        q = 1
-        'my try for multi threaded cpu benchmark
-        While q <= 1000000000
-            budala = budala + 0.1
-
-            budala = budala - 0.1
+            total = total - 0.1
 
             q = q + 1
 
@@ -657,9 +613,53 @@ Partial Public Class Form1
         q = 1
         'my try for multi threaded cpu benchmark
         While q <= 1000000000
-            budala = budala + 0.1
+            total = total + 0.1
 
-            budala = budala - 0.1
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
+
+            q = q + 1
+
+        End While
+
+        q = 1
+        'my try for multi threaded cpu benchmark
+        While q <= 1000000000
+            total = total + 0.1
+
+            total = total - 0.1
 
             q = q + 1
 
