@@ -773,96 +773,96 @@ Partial Public Class Form1
         ' These locals all start at zero. Every loop adds and then subtracts the same amount, so
         ' each stays near zero and none of them overflows its type.
         Dim count As Decimal
-        Dim ratio As Decimal
-        Dim style As Integer
+        Dim decimalValue As Decimal
+        Dim integerValue As Integer
         Dim cores As Long
-        Dim whet As Double
-        Dim fhet As Double
-        Dim dhet As Long
-        Dim uux As Int16
-        ' This warm-up loop runs before bhet is taken, so its billion iterations are not timed.
-        ' Adding and then subtracting 1 leaves dhet at zero, so the Long never grows toward
+        Dim doubleBase As Double
+        Dim doubleValue As Double
+        Dim longValue As Long
+        Dim shortValue As Int16
+        ' This warm-up loop runs before firstStart is taken, so its billion iterations are not timed.
+        ' Adding and then subtracting 1 leaves longValue at zero, so the Long never grows toward
         ' overflow.
-        For uux1 As Int64 = 1 To 1000000000
-            dhet = dhet + 1
-            dhet = dhet - 1
+        For counter As Int64 = 1 To 1000000000
+            longValue = longValue + 1
+            longValue = longValue - 1
         Next
-        ' The first timed section starts here and ends at ghet. It covers the Long loop, four
-        ' Int16 loops, the Decimal loop and two Integer loops. Its tick count, whole, feeds both
+        ' The first timed section starts here and ends at firstEnd. It covers the Long loop, four
+        ' Int16 loops, the Decimal loop and two Integer loops. Its tick count, firstTicks, feeds both
         ' TextBox3 and the 8.5e10 score term.
-        Dim bhet As DateTime = DateAndTime.Now()
+        Dim firstStart As DateTime = DateAndTime.Now()
         ' This loop makes 2,000,000,001 iterations. The Int64 counter holds these bounds with room
         ' to spare.
-        For uux1 As Int64 = -1000000000 To 1000000000
-            dhet = dhet + 1
-            dhet = dhet - 1
+        For counter As Int64 = -1000000000 To 1000000000
+            longValue = longValue + 1
+            longValue = longValue - 1
         Next
         ' The Int16 counter must stay within -32768..32767. Bounds outside that range would
-        ' overflow the counter itself, not just uux. These short loops of 2,001 and 20,001
+        ' overflow the counter itself, not just shortValue. These short loops of 2,001 and 20,001
         ' iterations add little time next to the billion-iteration loops.
-        For uux1 As Int16 = -1000 To 1000
-            uux = uux + 1
-            uux = uux - 1
+        For counter As Int16 = -1000 To 1000
+            shortValue = shortValue + 1
+            shortValue = shortValue - 1
         Next
-        For uux1 As Int16 = -10000 To 10000
-            uux = uux + 1
-            uux = uux - 1
+        For counter As Int16 = -10000 To 10000
+            shortValue = shortValue + 1
+            shortValue = shortValue - 1
         Next
-        For uux1 As Int16 = -1000 To 1000
-            uux = uux + 1
-            uux = uux - 1
+        For counter As Int16 = -1000 To 1000
+            shortValue = shortValue + 1
+            shortValue = shortValue - 1
         Next
-        For uux1 As Int16 = -10000 To 10000
-            uux = uux + 1
-            uux = uux - 1
+        For counter As Int16 = -10000 To 10000
+            shortValue = shortValue + 1
+            shortValue = shortValue - 1
         Next
         ' Because count is Decimal, the loop's own increment and comparison are Decimal
         ' operations. The loop makes 10,000,001 iterations.
         For count = 0 To 10000000
-            ratio = ratio + 0.1
-            ratio = ratio - 0.1
+            decimalValue = decimalValue + 0.1
+            decimalValue = decimalValue - 0.1
         Next
         ' An Integer counter from -1,000,000,000 to 1,000,000,000 makes 2,000,000,001 iterations.
         ' The upper bound must stay below Integer's maximum of 2,147,483,647, or the counter
         ' overflows.
         For number1 As Integer = -1000000000 To 1000000000
-            style = style + 1
-            style = style - 1
+            integerValue = integerValue + 1
+            integerValue = integerValue - 1
         Next
         For number As Integer = -1000000000 To 1000000000
-            style = style + 1
-            style = style - 1
+            integerValue = integerValue + 1
+            integerValue = integerValue - 1
         Next
-        ' The loops above finish before this timestamp, so only their work lies between bhet and
-        ' ghet.
-        Dim ghet As DateTime = DateAndTime.Now()
-        Dim whole As Long = ghet.Ticks - bhet.Ticks
+        ' The loops above finish before this timestamp, so only their work lies between firstStart and
+        ' firstEnd.
+        Dim firstEnd As DateTime = DateAndTime.Now()
+        Dim firstTicks As Long = firstEnd.Ticks - firstStart.Ticks
         ' Ticks are 100 ns, so dividing by 10,000,000 gives seconds. For example, 152,000,000
         ' ticks show as 15.2. The text comes from Double-to-String conversion and follows the
         ' current culture's decimal separator.
-        TextBox3.Text = CType((whole / 10000000), String)
+        TextBox3.Text = CType((firstTicks / 10000000), String)
         ' When this runs from the button click, this thread cannot return to the message loop
         ' until all the loops finish. Refresh forces the result to paint now rather than at the
         ' end.
         TextBox3.Parent.Refresh()
         ' The second integer section runs three Integer loops, 6,000,000,003 iterations in all.
-        ' Its tick count, hwhole, is shown in TextBox2 and feeds the 9.5e10 score term.
-        Dim shet1 As DateTime = DateAndTime.Now()
+        ' Its tick count, secondTicks, is shown in TextBox2 and feeds the 9.5e10 score term.
+        Dim secondStart As DateTime = DateAndTime.Now()
         For number As Integer = -1000000000 To 1000000000
-            style = style + 1
-            style = style - 1
+            integerValue = integerValue + 1
+            integerValue = integerValue - 1
         Next
         For number As Integer = -1000000000 To 1000000000
-            style = style + 1
-            style = style - 1
+            integerValue = integerValue + 1
+            integerValue = integerValue - 1
         Next
         For number As Integer = -1000000000 To 1000000000
-            style = style + 1
-            style = style - 1
+            integerValue = integerValue + 1
+            integerValue = integerValue - 1
         Next
-        Dim hhet1 As DateTime = DateAndTime.Now()
-        Dim hwhole As Long = hhet1.Ticks - shet1.Ticks
-        TextBox2.Text = CType((hwhole / 10000000), String)
+        Dim secondEnd As DateTime = DateAndTime.Now()
+        Dim secondTicks As Long = secondEnd.Ticks - secondStart.Ticks
+        TextBox2.Text = CType((secondTicks / 10000000), String)
         TextBox2.Parent.Refresh()
         ' The floating-point section runs six loops of 1,000,000,000 iterations each, timed from
         ' start to endtime. The loop counter fact is a Double. Whole numbers up to 2^53 are exact
@@ -871,31 +871,31 @@ Partial Public Class Form1
         Dim start As DateTime = DateAndTime.Now ' Get current time
         Dim fact As Double
         For fact = 1.0# To 1000000000.0#
-            ' Both lines read whet, which is never assigned and stays zero. Each iteration
-            ' therefore stores 12.568 and then -12.568 into fhet, and no rounding error builds up
+            ' Both lines read doubleBase, which is never assigned and stays zero. Each iteration
+            ' therefore stores 12.568 and then -12.568 into doubleValue, and no rounding error builds up
             ' across iterations.
-            fhet = whet + 12.568
-            fhet = whet - 12.568
+            doubleValue = doubleBase + 12.568
+            doubleValue = doubleBase - 12.568
         Next
         For fact = 1.0# To 1000000000.0#
-            fhet = whet + 12.568
-            fhet = whet - 12.568
+            doubleValue = doubleBase + 12.568
+            doubleValue = doubleBase - 12.568
         Next
         For fact = 1.0# To 1000000000.0#
-            fhet = whet + 12.568
-            fhet = whet - 12.568
+            doubleValue = doubleBase + 12.568
+            doubleValue = doubleBase - 12.568
         Next
         For fact = 1.0# To 1000000000.0#
-            fhet = whet + 12.568
-            fhet = whet - 12.568
+            doubleValue = doubleBase + 12.568
+            doubleValue = doubleBase - 12.568
         Next
         For fact = 1.0# To 1000000000.0#
-            fhet = whet + 12.568
-            fhet = whet - 12.568
+            doubleValue = doubleBase + 12.568
+            doubleValue = doubleBase - 12.568
         Next
         For fact = 1.0# To 1000000000.0#
-            fhet = whet + 12.568
-            fhet = whet - 12.568
+            doubleValue = doubleBase + 12.568
+            doubleValue = doubleBase - 12.568
         Next
         ' This timestamp closes the floating-point section. The aborts that follow come after it,
         ' so thread shutdown is not counted in diff.
@@ -1573,10 +1573,10 @@ Partial Public Class Form1
         ' and used as the 3e10 score term's divisor.
         Dim diff As Long = (endtime.Ticks - start.Ticks)
         TextBox4.Text = (CType((diff / 10000000), String))
-        Dim FPU1 As Long = CType(((whole + diff) / 2), Long)
+        Dim FPU1 As Long = CType(((firstTicks + diff) / 2), Long)
         Dim FPU As Long = CType((diff), Long)
-        Dim ALU As Long = CType((whole), Long)
-        Dim ALU2 As Long = CType((hwhole), Long)
+        Dim ALU As Long = CType((firstTicks), Long)
+        Dim ALU2 As Long = CType((secondTicks), Long)
         ' The score sums three terms, each a constant divided by a section's tick count, so a
         ' faster section gives a larger score. A tick is 100 ns, so each term is the constant
         ' divided by 10,000,000 and then by the seconds: 3,000 over the floating-point seconds,
@@ -1585,10 +1585,10 @@ Partial Public Class Form1
         ' 10 both work in Double. A section measured as zero ticks would make its term infinite,
         ' and converting that to Long throws an OverflowException. The conversion rounds to the
         ' nearest whole number.
-        Dim averagefpu As Long = CType(((3 * (10 ^ 10) / FPU) + (8.5 * (10 ^ 10) / ALU) + (9.5 * 10 ^ 10 / ALU2)), Long)
+        Dim score As Long = CType(((3 * (10 ^ 10) / FPU) + (8.5 * (10 ^ 10) / ALU) + (9.5 * 10 ^ 10 / ALU2)), Long)
         ' The per-thread score is multiplied by the processor count set just above. With the 1300
         ' example on 8 processors, this shows 10400.
-        TextBox6.Text = CType((averagefpu * cores), String)
+        TextBox6.Text = CType((score * cores), String)
         worker1.Abort()
         worker2.Abort()
         worker3.Abort()
