@@ -840,7 +840,7 @@ Partial Public Class Form1
         ' Ticks are 100 ns, so dividing by 10,000,000 gives seconds. For example, 152,000,000
         ' ticks show as 15.2. The text comes from Double-to-String conversion and follows the
         ' current culture's decimal separator.
-        TextBox3.Text = CType((firstTicks / 10000000), String)
+        TextBox3.Text = firstTicks / TimeSpan.TicksPerSecond
         ' When this runs from the button click, this thread cannot return to the message loop
         ' until all the loops finish. Refresh forces the result to paint now rather than at the
         ' end.
@@ -862,7 +862,7 @@ Partial Public Class Form1
         Next
         Dim secondEnd As DateTime = DateAndTime.Now()
         Dim secondTicks As Long = secondEnd.Ticks - secondStart.Ticks
-        TextBox2.Text = CType((secondTicks / 10000000), String)
+        TextBox2.Text = secondTicks / TimeSpan.TicksPerSecond
         TextBox2.Parent.Refresh()
         ' The floating-point section runs six loops of 1,000,000,000 iterations each, timed from
         ' start to endtime. The loop counter fact is a Double. Whole numbers up to 2^53 are exact
@@ -1572,11 +1572,7 @@ Partial Public Class Form1
         ' This is the floating-point section's length in ticks. It is shown as seconds in TextBox4
         ' and used as the 3e10 score term's divisor.
         Dim diff As Long = (endtime.Ticks - start.Ticks)
-        TextBox4.Text = (CType((diff / 10000000), String))
-        Dim FPU1 As Long = CType(((firstTicks + diff) / 2), Long)
-        Dim FPU As Long = CType((diff), Long)
-        Dim ALU As Long = CType((firstTicks), Long)
-        Dim ALU2 As Long = CType((secondTicks), Long)
+        TextBox4.Text = diff / TimeSpan.TicksPerSecond
         ' The score sums three terms, each a constant divided by a section's tick count, so a
         ' faster section gives a larger score. A tick is 100 ns, so each term is the constant
         ' divided by 10,000,000 and then by the seconds: 3,000 over the floating-point seconds,
@@ -1585,10 +1581,10 @@ Partial Public Class Form1
         ' 10 both work in Double. A section measured as zero ticks would make its term infinite,
         ' and converting that to Long throws an OverflowException. The conversion rounds to the
         ' nearest whole number.
-        Dim score As Long = CType(((3 * (10 ^ 10) / FPU) + (8.5 * (10 ^ 10) / ALU) + (9.5 * 10 ^ 10 / ALU2)), Long)
+        Dim score As Long = (3 * (10 ^ 10) / diff) + (8.5 * (10 ^ 10) / firstTicks) + (9.5 * 10 ^ 10 / secondTicks)
         ' The per-thread score is multiplied by the processor count set just above. With the 1300
         ' example on 8 processors, this shows 10400.
-        TextBox6.Text = CType((score * cores), String)
+        TextBox6.Text = score * cores
         worker1.Abort()
         worker2.Abort()
         worker3.Abort()
