@@ -59,7 +59,7 @@ Partial Public Class Form1
         Dim f, y, y0 As Double
         Dim dX, dOP As Decimal
         Dim l, iSC As Short
-        Dim time As Long
+        Dim score As Long
 
 
         For l = -10000 To 10000
@@ -107,7 +107,7 @@ Partial Public Class Form1
 
         ' DateTime ticks are 100 ns, 10,000,000 per second, so 25,000,000 ticks shows as 2.5
         ' seconds.
-        TextBox7.Text = (Int32Tick / 10000000)
+        TextBox7.Text = (Int32Tick / TimeSpan.TicksPerSecond)
         ' The handler blocks the UI thread until it ends, so the box is repainted here. Without
         ' this the value would not appear until every block finishes.
         TextBox7.Parent.Refresh()
@@ -124,7 +124,7 @@ Partial Public Class Form1
         '
         Int64Tick = Int64End.Ticks - Int64Start.Ticks       'can be divided
 
-        TextBox1.Text = (Int64Tick / 10000000)
+        TextBox1.Text = (Int64Tick / TimeSpan.TicksPerSecond)
         TextBox1.Parent.Refresh()
 
 
@@ -139,26 +139,18 @@ Partial Public Class Form1
 
         DobleTick = DobleEnd.Ticks - DobleStart.Ticks       'can be divided
 
-        TextBox11.Text = (DobleTick / 10000000)
+        TextBox11.Text = (DobleTick / TimeSpan.TicksPerSecond)
         TextBox11.Parent.Refresh()
-
-        Dim Integer32, Integer64, Average, doble As Long
-
-        Average = (Int32Tick + DobleTick) / 2
-
-        Integer32 = Int32Tick
-        Integer64 = DobleTick
-        doble = Int64Tick
 
         ' Weights are 70e9 on the first block (Int32Tick), 25e9 on the floating-point block
         ' (DobleTick) and 95e9 on the second integer block (Int64Tick). With each at 10 s
         ' (100,000,000 ticks) this is 700 + 250 + 950 = 1,900. Each quotient is a Double rounded
         ' into a Long, and a zero tick count gives Infinity, so the conversion throws
         ' OverflowException.
-        time = 70000000000 / Integer32 + 25000000000 / Integer64 + 95000000000 / doble
+        score = 70000000000 / Int32Tick + 25000000000 / DobleTick + 95000000000 / Int64Tick
 
         ' The shown score is four times the sum, so 1,900 becomes 7,600.
-        TextBox8.Text = (time + time + time + time)
+        TextBox8.Text = (score + score + score + score)
 
         Label16.Text = "Benchmark 3 complete."
         ' Hiding the button keeps this run from being started again on the same form.
@@ -326,9 +318,9 @@ Partial Public Class Form1
         Dim SB1M1thread3 As New System.Threading.Thread(AddressOf Workload64)
 
         Dim Int32C, Int32CT As Integer
-        Dim Int32Tick, Int64Tick, processors As Long
+        Dim Int32Tick, DobleTick, processors As Long
 
-        Dim Int64Start, Int64End, DobleStart, DobleEnd As DateTime
+        Dim DobleStart, DobleEnd, Int32Start, Int32End As DateTime
 
         MessageBox.Show("Benchmarking will begin once you press OK. Please note that it may take several minutes to complete the benchmark depending on the speed of your CPU. The application may become unresponsive for a period of time during benchmarking; please leave the benchmark running.", "Smiles App", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -382,15 +374,14 @@ Partial Public Class Form1
         Dim l, k As Short
         Dim iSC, iSD As Long
 
-        ' This loop runs before DobleStart, so its time is not part of the score.
+        ' This loop runs before Int32Start, so its time is not part of the score.
         For iSD = 1 To 1000000000
             iSC = iSC + 1
             iSC = iSC - 1
         Next iSD
 
-        ' Timing covers the Long, Short, Decimal and Integer loops down to DobleEnd. The result
-        ' goes into Int32Tick despite the Doble names.
-        DobleStart = Now
+        ' Timing covers the Long, Short, Decimal and Integer loops down to Int32End.
+        Int32Start = Now
 
         For iSD = -1000000000 To 1000000000
             iSC = iSC + 1
@@ -427,16 +418,16 @@ Partial Public Class Form1
             Int32CT = Int32CT - 1
         Next Int32C
 
-        DobleEnd = Now
+        Int32End = Now
 
-        Int32Tick = DobleEnd.Ticks - DobleStart.Ticks
+        Int32Tick = Int32End.Ticks - Int32Start.Ticks
 
-        TextBox12.Text = (Int32Tick / 10000000)
+        TextBox12.Text = (Int32Tick / TimeSpan.TicksPerSecond)
         TextBox12.Parent.Refresh()
 
 
         'Timing
-        Int64Start = Now
+        DobleStart = Now
 
         For f = 1 To 10000000000
             y = y0 + 12.568
@@ -447,11 +438,11 @@ Partial Public Class Form1
             y = y0 - 12.568
         Next f
 
-        Int64End = Now
+        DobleEnd = Now
 
-        Int64Tick = Int64End.Ticks - Int64Start.Ticks
+        DobleTick = DobleEnd.Ticks - DobleStart.Ticks
 
-        TextBox10.Text = (Int64Tick / 10000000)
+        TextBox10.Text = (DobleTick / TimeSpan.TicksPerSecond)
         TextBox10.Parent.Refresh()
 
         ' The helper threads stop only after both timed blocks, so they run through the whole
@@ -470,24 +461,19 @@ Partial Public Class Form1
             processors = 4
         End If
 
-        Int64Tick = Int64End.Ticks - Int64Start.Ticks
+        DobleTick = DobleEnd.Ticks - DobleStart.Ticks
 
-        TextBox10.Text = (Int64Tick / 10000000)
+        TextBox10.Text = (DobleTick / TimeSpan.TicksPerSecond)
 
-        Dim average, integer32, integer64, doub As Long
+        Dim score As Long
 
-        average = (Int32Tick + Int64Tick) / 2
-
-        integer32 = Int64Tick
-        integer64 = Int32Tick
-
-        ' integer32 holds the floating-point time and integer64 the integer time. With 20 s
+        ' DobleTick holds the floating-point time and Int32Tick the integer time. With 20 s
         ' floating (200,000,000 ticks) and 10 s integer (100,000,000 ticks) this is 550 + 900 =
         ' 1,450, and 4 processors give 5,800. A zero tick count makes the Long conversion throw
         ' OverflowException.
-        doub = 110000000000 / integer32 + 90000000000 / integer64
+        score = 110000000000 / DobleTick + 90000000000 / Int32Tick
 
-        TextBox14.Text = (doub * processors)
+        TextBox14.Text = (score * processors)
 
 
         Label16.Text = "Benchmark 1 complete."
