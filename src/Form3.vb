@@ -17,7 +17,7 @@ Public Class Form3
         Dim ComputerInfo As New Microsoft.VisualBasic.Devices.ComputerInfo
 
         Dim returnvalue As String
-        Dim s As String
+        Dim processor As String
         Dim searcher As New Management.ManagementObjectSearcher _
          ("root\CIMV2", "SELECT * FROM Win32_VideoController")
         Dim searchPro As New Management.ManagementObjectSearcher _
@@ -26,16 +26,16 @@ Public Class Form3
         If InfoType = InfoTypes.OperatingSystemName Then
             returnvalue = ComputerInfo.OSFullName
         ElseIf InfoType = InfoTypes.ProcessorName Then
-            ' Each Win32_Processor instance overwrites s, so with several processors the last
-            ' one's name is returned. With no instances the result is Nothing.
+            ' Each Win32_Processor instance overwrites processor, so with several processors the
+            ' last one's name is returned. With no instances the result is Nothing.
             For Each queryObj As Management.ManagementObject In searchPro.Get
-                s = queryObj.GetPropertyValue("Name").ToString
+                processor = queryObj.GetPropertyValue("Name").ToString
             Next
-            returnvalue = s
+            returnvalue = processor
         ElseIf InfoType = InfoTypes.AmountOfMemory Then
             ' TotalPhysicalMemory is in bytes and two divisions by 1024 give MB, e.g.
             ' 8,589,934,592 bytes gives "8192 MB".
-            returnvalue = Math.Round(Convert.ToDouble(Val(ComputerInfo.TotalPhysicalMemory)) / 1024 / 1024, 2) & " MB"
+            returnvalue = Math.Round(ComputerInfo.TotalPhysicalMemory / 1024 / 1024, 2) & " MB"
         ElseIf InfoType = InfoTypes.VideocardName Then
             For Each queryObj As Management.ManagementObject In searcher.Get
                 videocard = queryObj.GetPropertyValue("Name").ToString
@@ -45,7 +45,7 @@ Public Class Form3
             For Each queryObj As Management.ManagementObject In searcher.Get
                 vm = queryObj.GetPropertyValue("AdapterRAM").ToString
             Next
-            returnvalue = Math.Round(Convert.ToDouble(Val(vm)) / 1024 / 1024, 2) & " MB"
+            returnvalue = Math.Round(Val(vm) / 1024 / 1024, 2) & " MB"
         End If
         searcher.Dispose()
         searchPro.Dispose()
