@@ -525,8 +525,7 @@ Partial Public Class Form1
         End While
     End Sub
     ''' <summary>
-    ''' Same 12 passes of 1000000000 iterations as Workload1 to Workload3. This method has a blank line before
-    ''' its fourth pass, but the pass count and the bound are identical to the others.
+    ''' Same 12 passes of 1000000000 iterations as Workload1 to Workload3.
     ''' </summary>
     Public Sub Workload4()
         'my try for multi threaded cpu benchmark
