@@ -39,7 +39,7 @@ Public Class BenchmarkTests
 
     ' A time shown in seconds, back in the 100 ns ticks it was measured in.
     Private Function Ticks(ByVal box As TextBox) As Long
-        Return CLng(CDbl(box.Text) * 10000000)
+        Return CLng(CDbl(box.Text) * TimeSpan.TicksPerSecond)
     End Function
 
 End Class
