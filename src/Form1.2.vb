@@ -20,10 +20,10 @@ Partial Public Class Form1
         TextBox2.Show()
         TextBox12.Hide()
         TextBox10.Hide()
-        ' One thread object is built for each of Workload1 through Workload64, but only worker1 through worker33 are
-        ' ever started, by the branches below. A thread that is never started only costs its
-        ' object. The workers keep the other processors loaded while this method's own thread runs
-        ' the timed loops.
+        ' One thread object is built for each of Workload1 through Workload64, but only worker1
+        ' through worker33 are ever started, by the branches below. A thread that is never started
+        ' only costs its object. The workers keep the other processors loaded while this method's
+        ' own thread runs the timed loops.
         Dim worker1 As New Threading.Thread(AddressOf Workload1)
         Dim worker2 As New Threading.Thread(AddressOf Workload2)
         Dim worker3 As New Threading.Thread(AddressOf Workload3)
