@@ -44,9 +44,9 @@ Partial Public Class Form1
         ' Integer holds up to 2,147,483,647, so the ±1,000,000,000 bounds used with Int32D fit.
         ' Each such loop runs 2,000,000,001 times.
         Dim Int32D, Int32DT As Integer
-        Dim Int32Tick, Int64Tick, DobleTick As Long
+        Dim Int32Tick, Int64Tick, DoubleTick As Long
 
-        Dim Int32Start, Int32End, Int64Start, Int64End, DobleStart, DobleEnd As DateTime
+        Dim Int32Start, Int32End, Int64Start, Int64End, DoubleStart, DoubleEnd As DateTime
 
         ' This timed block runs down to Int32End and includes the Short and Decimal loops, so
         ' adding a loop here changes Int32Tick and the score.
@@ -128,26 +128,26 @@ Partial Public Class Form1
         TextBox1.Parent.Refresh()
 
 
-        DobleStart = Now
+        DoubleStart = Now
         '
         For f = 1 To 10000000000
             y = y0 + 12.568
             y = y0 - 12.568
         Next
 
-        DobleEnd = Now
+        DoubleEnd = Now
 
-        DobleTick = DobleEnd.Ticks - DobleStart.Ticks       'can be divided
+        DoubleTick = DoubleEnd.Ticks - DoubleStart.Ticks       'can be divided
 
-        TextBox11.Text = (DobleTick / TimeSpan.TicksPerSecond)
+        TextBox11.Text = (DoubleTick / TimeSpan.TicksPerSecond)
         TextBox11.Parent.Refresh()
 
         ' Weights are 70e9 on the first block (Int32Tick), 25e9 on the floating-point block
-        ' (DobleTick) and 95e9 on the second integer block (Int64Tick). With each at 10 s
+        ' (DoubleTick) and 95e9 on the second integer block (Int64Tick). With each at 10 s
         ' (100,000,000 ticks) this is 700 + 250 + 950 = 1,900. Each quotient is a Double rounded
         ' into a Long, and a zero tick count gives Infinity, so the conversion throws
         ' OverflowException.
-        score = 70000000000 / Int32Tick + 25000000000 / DobleTick + 95000000000 / Int64Tick
+        score = 70000000000 / Int32Tick + 25000000000 / DoubleTick + 95000000000 / Int64Tick
 
         ' The shown score is four times the sum, so 1,900 becomes 7,600.
         TextBox8.Text = (score + score + score + score)
@@ -318,9 +318,9 @@ Partial Public Class Form1
         Dim SB1M1thread3 As New System.Threading.Thread(AddressOf Workload64)
 
         Dim Int32C, Int32CT As Integer
-        Dim Int32Tick, DobleTick, processors As Long
+        Dim Int32Tick, DoubleTick, processors As Long
 
-        Dim DobleStart, DobleEnd, Int32Start, Int32End As DateTime
+        Dim DoubleStart, DoubleEnd, Int32Start, Int32End As DateTime
 
         MessageBox.Show("Benchmarking will begin once you press OK. Please note that it may take several minutes to complete the benchmark depending on the speed of your CPU. The application may become unresponsive for a period of time during benchmarking; please leave the benchmark running.", "Smiles App", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -427,7 +427,7 @@ Partial Public Class Form1
 
 
         'Timing
-        DobleStart = Now
+        DoubleStart = Now
 
         For f = 1 To 10000000000
             y = y0 + 12.568
@@ -438,11 +438,11 @@ Partial Public Class Form1
             y = y0 - 12.568
         Next f
 
-        DobleEnd = Now
+        DoubleEnd = Now
 
-        DobleTick = DobleEnd.Ticks - DobleStart.Ticks
+        DoubleTick = DoubleEnd.Ticks - DoubleStart.Ticks
 
-        TextBox10.Text = (DobleTick / TimeSpan.TicksPerSecond)
+        TextBox10.Text = (DoubleTick / TimeSpan.TicksPerSecond)
         TextBox10.Parent.Refresh()
 
         ' The helper threads stop only after both timed blocks, so they run through the whole
@@ -461,17 +461,17 @@ Partial Public Class Form1
             processors = 4
         End If
 
-        DobleTick = DobleEnd.Ticks - DobleStart.Ticks
+        DoubleTick = DoubleEnd.Ticks - DoubleStart.Ticks
 
-        TextBox10.Text = (DobleTick / TimeSpan.TicksPerSecond)
+        TextBox10.Text = (DoubleTick / TimeSpan.TicksPerSecond)
 
         Dim score As Long
 
-        ' DobleTick holds the floating-point time and Int32Tick the integer time. With 20 s
+        ' DoubleTick holds the floating-point time and Int32Tick the integer time. With 20 s
         ' floating (200,000,000 ticks) and 10 s integer (100,000,000 ticks) this is 550 + 900 =
         ' 1,450, and 4 processors give 5,800. A zero tick count makes the Long conversion throw
         ' OverflowException.
-        score = 110000000000 / DobleTick + 90000000000 / Int32Tick
+        score = 110000000000 / DoubleTick + 90000000000 / Int32Tick
 
         TextBox14.Text = (score * processors)
 
